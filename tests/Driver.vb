@@ -84,9 +84,29 @@ Friend Class Driver
     ''' <summary>Types Value into the window's text box and presses OK.</summary>
     Public Shared Function Enter(ByVal Value As String) As Func(Of Form, Boolean)
         Return Function(f)
-                   Find(Of TextBox)(f, Function(t) True).Text = Value
+                   Dim Box As TextBox = Find(Of TextBox)(f, Function(t) True)
+                   If Box Is Nothing Then Return False
+                   Box.Text = Value
                    Return Press("OK")(f)
                End Function
+    End Function
+
+    ''' <summary>Runs the host stand-in's start with Args and returns what it printed.</summary>
+    Public Shared Function RunHost(ByVal ParamArray Args() As String) As String
+        Dim Out As New StringWriter
+        Dim Before As TextWriter = Console.Out
+        Console.SetOut(Out)
+        Try
+            Assert.Equal(0, Host.Program.Main(Args))
+        Finally
+            Console.SetOut(Before)
+        End Try
+        Return Out.ToString()
+    End Function
+
+    ''' <summary>A new empty folder for a test's working files.</summary>
+    Public Shared Function NewFolder() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     End Function
 
     Public Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Match As Func(Of T, Boolean)) As T

@@ -1,0 +1,7 @@
+      SUBROUTINE LIQISOI(N, X, Y)
+C     Wrapper called by the simulator.
+      INTEGER N
+      REAL*8 X(N), Y(N)
+      CALL LIQISO(N, X, Y)
+      RETURN
+      END

@@ -1,0 +1,3 @@
+// Gas bed template
+BLOCKS
+  B1 as gas_bed;
