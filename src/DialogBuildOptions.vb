@@ -79,8 +79,10 @@ Friend Class DialogBuildOptions
 		
 		Cancel = (Index = 1)
 		
-		' Hidden, not closed, so the caller can still read Cancel and the properties.
-		Me.Hide()
+		' Hidden, not closed, so the caller can still read Cancel and the properties. Setting
+		' DialogResult hides it and gives the owner back its input, which Hide alone does not
+		' under Mono.
+		Me.DialogResult = If(Cancel, DialogResult.Cancel, DialogResult.OK)
 	End Sub
 	
 	Private Sub optServer_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optServer.CheckedChanged

@@ -311,7 +311,7 @@ Friend Class FormProcOrg
                         If Dir(sStubDest) <> vbNullString Then Call Kill(sStubDest)
 
                         'Check where to find makestub file for INTEL systems
-                        sProcFolder = Registry.LocalMachine.OpenSubKey("Software\\Belnelia\\AMSYSTEM\\" & sInstPath & "\\Dir", False).GetValue("Root").ToString & sAMProcFolder
+                        sProcFolder = Registry.LocalMachine.OpenSubKey("Software\Belnelia\AMSYSTEM\" & sInstPath & "\Dir", False).GetValue("Root").ToString & sAMProcFolder
                         'Construct file name
                         sStubSrc = sProcFolder & Path.DirectorySeparatorChar & "makestub." & sTargetPlatform
 

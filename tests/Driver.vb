@@ -46,12 +46,16 @@ Friend Class Driver
                 Seen.Add(Text)
                 mSteps.Dequeue()
                 mIdleTicks = 0
+                Return
             End If
-        ElseIf mIdleTicks > 50 Then
+        End If
+        If mIdleTicks > 300 Then
+            Console.Error.WriteLine("Driver: stuck at " & Top.Text & "; " & String.Join("; ", Faults))
+            Environment.Exit(3)
+        ElseIf mIdleTicks Mod 50 = 0 Then
             Faults.Add("unexpected " & Top.Text & ": " & TextOf(Top))
             mSteps.Clear()
             Top.Close()
-            mIdleTicks = 40
         End If
     End Sub
 
@@ -79,6 +83,12 @@ Friend Class Driver
                    f.BeginInvoke(New MethodInvoker(AddressOf Target.PerformClick))
                    Return True
                End Function
+    End Function
+
+    ''' <summary>Runs Action from the window's message loop, where it may open a modal window.</summary>
+    Public Shared Function Post(ByVal Window As Form, ByVal Action As Action) As Boolean
+        Window.BeginInvoke(Action)
+        Return True
     End Function
 
     ''' <summary>Types Value into the window's text box and presses OK.</summary>
