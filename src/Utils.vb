@@ -110,6 +110,7 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
             Dim frmNew As New FormPropOrg
             With frmNew
                 .Flowsheet = Application.Simulation.Flowsheet
+                .StartPosition = FormStartPosition.Manual
                 .Location = New Point(TwipsToPixelsX(20 * Application.Left + (20 * Application.Width - PixelsToTwipsX(.Width)) / 2), TwipsToPixelsY(20 * Application.Top + (20 * Application.Height - PixelsToTwipsY(.Height)) / 2))
                 .ShowDialog()
             End With
