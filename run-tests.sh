@@ -7,7 +7,9 @@ dotnet build tests/CHROMUtilities.Tests.vbproj -c Release -nologo -v q -clp:Erro
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')
 results=tests/bin/Release/net48/results.xml
 rm -f "$results"
-MONO_IOMAP=all xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+# The dialogs load their state when activated, which on X needs a window manager.
+MONO_IOMAP=all xvfb-run -a bash -c 'openbox >/dev/null 2>&1 & sleep 1; exec mono "$0" "$@"' \
+  "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   tests/bin/Release/net48/CHROMUtilities.Tests.dll -noshadow -xml "$results"
 rc=$?
 [ -f "$results" ] || { echo "0 passed, 1 failed"; exit 1; }

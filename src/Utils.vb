@@ -119,4 +119,47 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
         End If
     End Sub
 
+    ''' <summary>
+    ''' Opens the history-record dialog on the host's flowsheet. Like Properties, errors reach the
+    ''' caller.
+    ''' </summary>
+    Public Sub FlowRecord()
+        If Not (Application Is Nothing) Then
+            Dim frmNew As New DialogFlowRecord
+            With frmNew
+                .Flowsheet = Application.Simulation.Flowsheet
+                .StartPosition = FormStartPosition.Manual
+                .Location = New Point(TwipsToPixelsX(20 * Application.Left + (20 * Application.Width - PixelsToTwipsX(.Width)) / 2), TwipsToPixelsY(20 * Application.Top + (20 * Application.Height - PixelsToTwipsY(.Height)) / 2))
+                .ShowDialog()
+            End With
+            frmNew.Close()
+            frmNew = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user choose the flowsheet's component list. The host keeps no solvent list, so
+    ''' the solvent frame is disabled.
+    ''' </summary>
+    Public Sub FlowCompList()
+        If Not (Application Is Nothing) Then
+            Dim Flowsheet As Object = Application.Simulation.Flowsheet
+            Dim frmNew As New DialogFlowCompList2
+            With frmNew
+                For Each Name As Object In Flowsheet.Properties.ComponentListNames
+                    .cboMain(0).Items.Add(Name)
+                    .cboMain(1).Items.Add(Name)
+                Next
+                .cboMain(0).SelectedItem = Flowsheet.ComponentList.Value
+                .DisableSolvent()
+                .StartPosition = FormStartPosition.Manual
+                .Location = New Point(TwipsToPixelsX(20 * Application.Left + (20 * Application.Width - PixelsToTwipsX(.Width)) / 2), TwipsToPixelsY(20 * Application.Top + (20 * Application.Height - PixelsToTwipsY(.Height)) / 2))
+                .ShowDialog()
+                If .bOK And .bDirty Then Flowsheet.ComponentList.Value = .cboMain(0).Text
+            End With
+            frmNew.Close()
+            frmNew = Nothing
+        End If
+    End Sub
+
 End Class

@@ -1,0 +1,73 @@
+Public Class FlowTests
+
+    Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.flowsheet")
+
+    Private Shared Function Flowsheet(ByVal ParamArray Lines() As String) As String
+        Dim File As String = Path.Combine(Driver.NewFolder(), "record.flowsheet")
+        IO.File.WriteAllLines(File, Lines)
+        Return File
+    End Function
+
+    Private Shared ReadOnly GasBed() As String = {
+        "stream S1 gas_Material_Connection", "block B1 gas_bed",
+        "variable S1.F algebraic", "variable S1.T algebraic", "variable S1.P algebraic", "variable S1.Y(1) algebraic",
+        "variable B1.layer(1).tg(1) algebraic", "variable B1.Length parameter"}
+
+    <Fact>
+    Public Sub FlowRecordRecordsTheChosenStreamVariablesAndKeepsTheChoice()
+        Dim Output As String
+        Using d As New Driver
+            d.On("Enable History Record", Function(f)
+                                              Dim Dialog As DialogFlowRecord = DirectCast(f, DialogFlowRecord)
+                                              Dialog.optStream(2).Checked = True
+                                              Dialog.chkStream(2).Checked = True
+                                              Return Driver.Press("OK")(f)
+                                          End Function)
+            Output = Driver.RunHost("FlowRecord", Flowsheet(GasBed.Concat({"global Record_Profiles False|True|False|False|False|False|False|False|False|True|False|False|False|False|False|False|False|False|False"}).ToArray()), Driver.NewFolder())
+            d.Finish()
+        End Using
+        Dim Lines() As String = Output.Replace(vbCr, "").Split(CChar(vbLf))
+        Assert.Equal({"Recorded: S1.T", "Recorded: B1.layer(1).tg(1)"}, Lines.Where(Function(l) l.StartsWith("Recorded: ")))
+        Assert.Contains("Msg: Recording T", Lines)
+        Dim Stored As String = Lines.First(Function(l) l.StartsWith("Record_Profiles: ")).Substring(17)
+        Assert.Equal("False|False|True|False|False|True|False|False|False|True|False|False|False|False|False|False|False|False|False", Stored)
+
+        ' Opened again on the stored value, the boxes show it; Cancel changes nothing.
+        Dim Shown() As Boolean = Nothing
+        Using d As New Driver
+            d.On("Enable History Record", Function(f)
+                                              Dim Dialog As DialogFlowRecord = DirectCast(f, DialogFlowRecord)
+                                              Shown = {Dialog.optStream(2).Checked, Dialog.chkStream(2).Checked, Dialog.chkStream(0).Checked, Dialog.optColumn(1).Checked}
+                                              Dialog.chkStream(0).Checked = True
+                                              Return Driver.Press("Cancel")(f)
+                                          End Function)
+            Output = Driver.RunHost("FlowRecord", Flowsheet(GasBed.Concat({"global Record_Profiles " & Stored}).ToArray()), Driver.NewFolder())
+            d.Finish()
+        End Using
+        Assert.Equal({True, True, False, True}, Shown)
+        Assert.Contains("Record_Profiles: " & Stored, Output)
+        Assert.DoesNotContain("Recorded: ", Output)
+        Assert.DoesNotContain("Msg: ", Output)
+    End Sub
+
+    <Fact>
+    Public Sub FlowCompListChangesTheDefaultOnlyOnOK()
+        For Each Button As String In {"OK", "Cancel"}
+            Dim Shown() As Object = Nothing
+            Dim Output As String
+            Using d As New Driver
+                d.On("Flowsheet Component List", Function(f)
+                                                     Dim Dialog As DialogFlowCompList2 = DirectCast(f, DialogFlowCompList2)
+                                                     Shown = {Dialog.cboMain(0).Text, Dialog.cboMain(1).Items.Count, Dialog.grpMain.Enabled}
+                                                     Dialog.cboMain(0).SelectedItem = "Props"
+                                                     Return Driver.Press(Button)(f)
+                                                 End Function)
+                Output = Driver.RunHost("FlowCompList", Sample, Driver.NewFolder())
+                d.Finish()
+            End Using
+            Assert.Equal({"Default", 2, False}, Shown)
+            Assert.Contains("ComponentList: " & If(Button = "OK", "Props", "Default"), Output)
+        Next
+    End Sub
+
+End Class
