@@ -114,6 +114,16 @@ Friend Class Driver
         Return Out.ToString()
     End Function
 
+    ''' <summary>The host stand-in's sample flowsheet, laid beside the tests by the build.</summary>
+    Public Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.flowsheet")
+
+    ''' <summary>A flowsheet file made of Lines, in a new folder.</summary>
+    Public Shared Function Flowsheet(ByVal ParamArray Lines() As String) As String
+        Dim File As String = Path.Combine(NewFolder(), "test.flowsheet")
+        IO.File.WriteAllLines(File, Lines)
+        Return File
+    End Function
+
     ''' <summary>A new empty folder for a test's working files.</summary>
     Public Shared Function NewFolder() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName

@@ -1,13 +1,5 @@
 Public Class FlowTests
 
-    Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.flowsheet")
-
-    Private Shared Function Flowsheet(ByVal ParamArray Lines() As String) As String
-        Dim File As String = Path.Combine(Driver.NewFolder(), "record.flowsheet")
-        IO.File.WriteAllLines(File, Lines)
-        Return File
-    End Function
-
     Private Shared ReadOnly GasBed() As String = {
         "stream S1 gas_Material_Connection", "block B1 gas_bed",
         "variable S1.F algebraic", "variable S1.T algebraic", "variable S1.P algebraic", "variable S1.Y(1) algebraic",
@@ -23,7 +15,7 @@ Public Class FlowTests
                                               Dialog.chkStream(2).Checked = True
                                               Return Driver.Press("OK")(f)
                                           End Function)
-            Output = Driver.RunHost("FlowRecord", Flowsheet(GasBed.Concat({"global Record_Profiles False|True|False|False|False|False|False|False|False|True|False|False|False|False|False|False|False|False|False"}).ToArray()), Driver.NewFolder())
+            Output = Driver.RunHost("FlowRecord", Driver.Flowsheet(GasBed.Concat({"global Record_Profiles False|True|False|False|False|False|False|False|False|True|False|False|False|False|False|False|False|False|False"}).ToArray()), Driver.NewFolder())
             d.Finish()
         End Using
         Dim Lines() As String = Output.Replace(vbCr, "").Split(CChar(vbLf))
@@ -41,13 +33,27 @@ Public Class FlowTests
                                               Dialog.chkStream(0).Checked = True
                                               Return Driver.Press("Cancel")(f)
                                           End Function)
-            Output = Driver.RunHost("FlowRecord", Flowsheet(GasBed.Concat({"global Record_Profiles " & Stored}).ToArray()), Driver.NewFolder())
+            Output = Driver.RunHost("FlowRecord", Driver.Flowsheet(GasBed.Concat({"global Record_Profiles " & Stored}).ToArray()), Driver.NewFolder())
             d.Finish()
         End Using
         Assert.Equal({True, True, False, True}, Shown)
         Assert.Contains("Record_Profiles: " & Stored, Output)
         Assert.DoesNotContain("Recorded: ", Output)
         Assert.DoesNotContain("Msg: ", Output)
+    End Sub
+
+    <Fact>
+    Public Sub FlowRecordWithoutAKnownPhaseCannotBeAccepted()
+        Dim CanAccept As Boolean = True
+        Using d As New Driver
+            d.On("Enable History Record", Function(f)
+                                              CanAccept = Driver.Find(Of Button)(f, Function(b) b.Text = "&OK").Enabled
+                                              Return Driver.Press("Cancel")(f)
+                                          End Function)
+            Driver.RunHost("FlowRecord", Driver.Flowsheet("stream R1 ionx_r_Material_Connection", "block M1 mixer", "variable R1.F algebraic"), Driver.NewFolder())
+            d.Finish()
+        End Using
+        Assert.False(CanAccept)
     End Sub
 
     <Fact>
@@ -62,7 +68,7 @@ Public Class FlowTests
                                                      Dialog.cboMain(0).SelectedItem = "Props"
                                                      Return Driver.Press(Button)(f)
                                                  End Function)
-                Output = Driver.RunHost("FlowCompList", Sample, Driver.NewFolder())
+                Output = Driver.RunHost("FlowCompList", Driver.Sample, Driver.NewFolder())
                 d.Finish()
             End Using
             Assert.Equal({"Default", 2, False}, Shown)

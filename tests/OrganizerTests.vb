@@ -1,7 +1,5 @@
 Public Class OrganizerTests
 
-    Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.flowsheet")
-
     <Fact>
     Public Sub DemosCopiesTheChosenDemoOnceAndHasTheHostOpenIt()
         Dim Work As String = Driver.NewFolder()
@@ -18,7 +16,7 @@ Public Class OrganizerTests
                                                 Return Driver.Press("Open")(f)
                                             End Function)
             d.On("Open Demo", Driver.Press("OK"))
-            Output = Driver.RunHost("Demos", Sample, Work)
+            Output = Driver.RunHost("Demos", Driver.Sample, Work)
             d.Finish()
             Assert.Contains("will be automatically created", d.Seen(1))
         End Using
@@ -35,7 +33,7 @@ Public Class OrganizerTests
                                                 Return Driver.Press("Open")(f)
                                             End Function)
             d.On("Open Demo", Driver.Press("OK"))
-            Output = Driver.RunHost("Demos", Sample, Work)
+            Output = Driver.RunHost("Demos", Driver.Sample, Work)
             d.Finish()
             Assert.Contains("is already present", d.Seen(1))
         End Using
@@ -59,7 +57,7 @@ Public Class OrganizerTests
             d.On("Copy Directory Name", Driver.Enter("Plant1"))
             d.On("Copy Directory Name", Driver.Press("OK"))
             d.On("Copy Directory Name", Driver.Enter("Plant2"))
-            Output = Driver.RunHost("Templates", Sample, Work)
+            Output = Driver.RunHost("Templates", Driver.Sample, Work)
             d.Finish()
             Assert.Contains("already exists", d.Seen(2))
         End Using
@@ -77,7 +75,7 @@ Public Class OrganizerTests
             d.On("Flowsheet Template Organizer", Driver.Press("Copy"))
             d.On("Copy Directory Name", Driver.Press("Cancel"))
             d.On("Flowsheet Template Organizer", Driver.Press("Close"))
-            Assert.DoesNotContain("OpenDocument", Driver.RunHost("Templates", Sample, Work))
+            Assert.DoesNotContain("OpenDocument", Driver.RunHost("Templates", Driver.Sample, Work))
             d.Finish()
         End Using
         Assert.Empty(Directory.GetFileSystemEntries(Work))

@@ -1,7 +1,6 @@
 Public Class ProcedureTests
 
     Private Shared ReadOnly Install As String = AppDomain.CurrentDomain.BaseDirectory
-    Private Shared ReadOnly Sample As String = Path.Combine(Install, "sample.flowsheet")
 
     Private Shared Function Template(ByVal Name As String) As String
         Return File.ReadAllText(Path.Combine(Install, "ProcDefs", Name))
@@ -32,7 +31,7 @@ Public Class ProcedureTests
                                         End Function)
             d.On("Add Procedure To Build", Driver.Press("OK"))
             d.On("Procedure Organizer", Driver.Press("Close"))
-            Driver.RunHost("Procedures", Sample, Work)
+            Driver.RunHost("Procedures", Driver.Sample, Work)
             d.Finish()
         End Using
         Assert.Equal({"Gas heat transfer", "Liquid isotherm"}, Items)
@@ -54,7 +53,7 @@ Public Class ProcedureTests
             d.On("Include Procedure", Driver.Press("No"))
             d.On("Procedure Organizer", Driver.Press("Close"))
             d.On("Delete Procedure", Driver.Press("No"))
-            Driver.RunHost("Procedures", Sample, Work)
+            Driver.RunHost("Procedures", Driver.Sample, Work)
             d.Finish()
         End Using
         Assert.Equal({True, False}, Checked)
@@ -78,7 +77,7 @@ Public Class ProcedureTests
                                                 Return Driver.Press("Edit")(f)
                                             End Function)
                 d.On("Procedure Organizer", Function(f) File.Exists(Args) AndAlso Driver.Press("Close")(f))
-                Driver.RunHost("Procedures", Sample, Work)
+                Driver.RunHost("Procedures", Driver.Sample, Work)
                 d.Finish()
             End Using
         Finally
@@ -95,7 +94,7 @@ Public Class ProcedureTests
             d.On("Library Build Options", Driver.Press("OK"))
             d.On("RunbuildScript", Driver.Press("OK"))
             d.On("Procedure Organizer", Driver.Press("Close"))
-            Driver.RunHost("Procedures", Sample, Work)
+            Driver.RunHost("Procedures", Driver.Sample, Work)
             d.Finish()
         End Using
         Dim Procedures As String = Path.Combine(Install, "Procedures")
@@ -137,7 +136,7 @@ Public Class ProcedureTests
                                           End Function)
             d.On("Build Makefile", Driver.Press("OK"))
             d.On("Procedure Organizer", Driver.Press("Close"))
-            Driver.RunHost("Procedures", Sample, Work)
+            Driver.RunHost("Procedures", Driver.Sample, Work)
             d.Finish()
             Assert.Equal("Build User Library: Build operation was cancelled.", d.Seen(2))
             Assert.Contains("  gasheat.f, gasheatI.f" & vbCrLf & "  MakeUserCode", d.Seen(5))
@@ -159,7 +158,7 @@ Public Class ProcedureTests
                                                 Return Driver.Press("Close")(f)
                                             End Function)
                 d.On("Delete Procedure", Driver.Press(Answer))
-                Driver.RunHost("Procedures", Sample, Work)
+                Driver.RunHost("Procedures", Driver.Sample, Work)
                 d.Finish()
             End Using
             Assert.Equal(Answer = "No", File.Exists(Path.Combine(Work, "gasheat.f")))

@@ -1,16 +1,8 @@
 Public Class PropertyTests
 
-    Private Shared Function Flowsheet(ByVal ParamArray Lines() As String) As String
-        Dim File As String = Path.Combine(Driver.NewFolder(), "props.flowsheet")
-        IO.File.WriteAllLines(File, Lines)
-        Return File
-    End Function
-
     Private Shared Function Organizer(ByVal f As Form) As FormPropOrg
         Return DirectCast(f, FormPropOrg)
     End Function
-
-    Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.flowsheet")
 
     <Fact>
     Public Sub ListsComponentListsAndSetsTheDefault()
@@ -27,7 +19,7 @@ Public Class PropertyTests
                                        End Function)
             d.On("Property Organizer", Function(f) Not Organizer(f).btnDef.Enabled AndAlso Driver.Press("Configure Component List")(f))
             d.On("Property Organizer", Driver.Press("Close"))
-            Output = Driver.RunHost("Properties", Sample, Driver.NewFolder())
+            Output = Driver.RunHost("Properties", Driver.Sample, Driver.NewFolder())
             d.Finish()
         End Using
         Assert.Equal({"Default", "Props", "<New Component List>", "Default"}, Items)
@@ -62,7 +54,7 @@ Public Class PropertyTests
                                            Selected.Add(CStr(Organizer(f).cboCmpLst.SelectedItem))
                                            Return Driver.Press("Close")(f)
                                        End Function)
-            Output = Driver.RunHost("Properties", Sample, Driver.NewFolder())
+            Output = Driver.RunHost("Properties", Driver.Sample, Driver.NewFolder())
             d.Finish()
             Assert.Equal("Add New Component List: You must enter a valid name to create a component list.", d.Seen(6))
         End Using
@@ -86,7 +78,7 @@ Public Class PropertyTests
                                        End Function)
             d.On("Upgrade Component List", Driver.Press("No"))
             d.On("Property Organizer", Driver.Press("Close"))
-            Output = Driver.RunHost("Properties", Flowsheet("component N2", "component CO2", "list Old set N2 AR", "list Older set XE", "default Old"), Driver.NewFolder())
+            Output = Driver.RunHost("Properties", Driver.Flowsheet("component N2", "component CO2", "list Old set N2 AR", "list Older set XE", "default Old"), Driver.NewFolder())
             d.Finish()
             Assert.Contains(vbCrLf & vbCrLf & "AR" & vbCrLf & vbCrLf & "Do you wish", d.Seen(1))
             Assert.DoesNotContain("N2", d.Seen(1))
@@ -102,7 +94,7 @@ Public Class PropertyTests
             d.On("Property Organizer", Function(f) Not Organizer(f).btnConv.Enabled AndAlso Driver.Post(f, AddressOf Organizer(f).btnConfAProp.PerformClick))
             d.On("Property Configuration Error", Driver.Press("OK"))
             d.On("Property Organizer", Driver.Press("Close"))
-            Output = Driver.RunHost("Properties", Flowsheet("list Solids set AR", "default Solids"), Driver.NewFolder())
+            Output = Driver.RunHost("Properties", Driver.Flowsheet("list Solids set AR", "default Solids"), Driver.NewFolder())
             d.Finish()
             Assert.Contains("were not fully configured", d.Seen(1))
         End Using
