@@ -3,7 +3,7 @@
 # Prints "N passed, N failed" last and exits non-zero when a test fails.
 set -u
 cd "$(dirname "$0")"
-dotnet build tests/CHROMUtilities.Tests.vbproj -c Release -nologo -v q -clp:ErrorsOnly\;NoSummary || exit 2
+dotnet build tests/CHROMUtilities.Tests.vbproj -c Release -nologo -v q -clp:ErrorsOnly\;NoSummary || { echo "0 passed, 1 failed"; exit 2; }
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')
 results=tests/bin/Release/net48/results.xml
 rm -f "$results"
