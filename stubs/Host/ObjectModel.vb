@@ -72,7 +72,11 @@ Public Class FlowsheetObject
 
     ''' <summary>The variables whose path below this object fits Pattern; "~" stands for any rest.</summary>
     Public Function FindMatchingVariables(ByVal Pattern As String) As List(Of Variable)
-        Return Variables.Where(Function(v) LCase(v.Name) Like LCase(Pattern.Replace("~", "*"))).ToList()
+        Return Variables.Where(Function(v) PathFits(v.Name, Pattern)).ToList()
+    End Function
+
+    Friend Shared Function PathFits(ByVal Path As String, ByVal Pattern As String) As Boolean
+        Return LCase(Path) Like LCase(Pattern.Replace("~", "*"))
     End Function
 End Class
 
@@ -106,7 +110,7 @@ Public Class Flowsheet
     Public IncrementalUpdate As Boolean = True
 
     Public Function FindMatchingVariables(ByVal Pattern As String) As List(Of Variable)
-        Return AllVariables().Where(Function(v) LCase(v.GetPath()) Like LCase(Pattern.Replace("~", "*"))).ToList()
+        Return AllVariables().Where(Function(v) FlowsheetObject.PathFits(v.GetPath(), Pattern)).ToList()
     End Function
 
     ''' <summary>The variable at the full path, or Nothing.</summary>
