@@ -63,7 +63,11 @@ errHandler:
     End Sub
 	
     Private Sub DialogFlowCompList2_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
-        ' Runs on every activation, so refocusing the dialog also clears both flags.
+        ' Only the first activation clears the flags that the caller's setup raised; returning
+        ' from another window keeps the user's changes.
+        Static bActivated As Boolean
+        If bActivated Then Exit Sub
+        bActivated = True
         bOK = False
         bDirty = False
     End Sub

@@ -494,9 +494,13 @@ Friend Class DialogFlowRecord
 	End Sub
 	
 	''' <summary>
-	''' Runs on every activation, so the controls are reloaded from Record_Profiles each time.
+	''' Loads the controls from Record_Profiles on the first activation only, so returning from
+	''' another window keeps the user's changes.
 	''' </summary>
 	Private Sub DialogFlowRecord_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+		Static bActivated As Boolean
+		If bActivated Then Exit Sub
+		bActivated = True
 		Try
 			Dim nIndex As Short
 			Dim sChecked() As String

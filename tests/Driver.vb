@@ -91,6 +91,20 @@ Friend Class Driver
         Return True
     End Function
 
+    ''' <summary>Takes the focus from Window to a window titled Elsewhere, as a user switching away does.</summary>
+    Public Shared Function Elsewhere(ByVal Window As Form) As Boolean
+        Return Post(Window, Sub()
+                                Dim Other As New Form With {.Text = "Elsewhere"}
+                                Other.Show()
+                                Other.Activate()
+                            End Sub)
+    End Function
+
+    ''' <summary>Queues the close of the window that Elsewhere opened and the return to the window titled Title.</summary>
+    Public Function Back(ByVal Title As String) As Driver
+        Return [On]("Elsewhere", Sub(f) f.Close()).On(Title, Sub(f) f.Activate())
+    End Function
+
     ''' <summary>Types Value into the window's text box and presses OK.</summary>
     Public Shared Function Enter(ByVal Value As String) As Func(Of Form, Boolean)
         Return Function(f)

@@ -13,8 +13,9 @@ Public Class FlowTests
                                               Dim Dialog As DialogFlowRecord = DirectCast(f, DialogFlowRecord)
                                               Dialog.optStream(2).Checked = True
                                               Dialog.chkStream(2).Checked = True
-                                              Return Driver.Press("OK")(f)
+                                              Return Driver.Elsewhere(f)
                                           End Function)
+            d.Back("Enable History Record").On("Enable History Record", Driver.Press("OK"))
             Output = Driver.RunHost("FlowRecord", Driver.Flowsheet(GasBed.Concat({"global Record_Profiles False|True|False|False|False|False|False|False|False|True|False|False|False|False|False|False|False|False|False"}).ToArray()), Driver.NewFolder())
             d.Finish()
         End Using
@@ -66,8 +67,9 @@ Public Class FlowTests
                                                      Dim Dialog As DialogFlowCompList2 = DirectCast(f, DialogFlowCompList2)
                                                      Shown = {Dialog.cboMain(0).Text, Dialog.cboMain(1).Items.Count, Dialog.grpMain.Enabled}
                                                      Dialog.cboMain(0).SelectedItem = "Props"
-                                                     Return Driver.Press(Button)(f)
+                                                     Return Driver.Elsewhere(f)
                                                  End Function)
+                d.Back("Flowsheet Component List").On("Flowsheet Component List", Driver.Press(Button))
                 Output = Driver.RunHost("FlowCompList", Driver.Sample, Driver.NewFolder())
                 d.Finish()
             End Using
