@@ -489,7 +489,7 @@ Friend Class DialogFlowRecord
             Me.Hide()
         Catch
             DisplayError("cmdMain_Click")
-            Cursor = System.Windows.Forms.Cursors.WaitCursor
+            Cursor = System.Windows.Forms.Cursors.Default
         End Try
 	End Sub
 	
