@@ -154,8 +154,8 @@ Friend Class FormProcOrg
             Call FileClose(iFileNum)
 
             ' Must be True before the list is refilled and checked below, so lstMain_ItemCheck
-            ' ignores these programmatic changes. It is cleared only at the end of a successful
-            ' load.
+            ' ignores these programmatic changes. It is cleared at the end of the load, or of a
+            ' failed one.
             bLoading = True
 
             With lstMain
@@ -195,7 +195,9 @@ Friend Class FormProcOrg
         Catch
             sProcName = "LoadProcList"
             Call DisplayError(sProcName)
+            Call FileClose(iFileNum)
             lstMain.Visible = True
+            bLoading = False
             Exit Sub
         End Try
     End Sub
@@ -514,11 +516,11 @@ ExitDoNothing:
                     End If
                 Next aProc
 
-                ' A batch file is written only for ServerType 1. Other server types get only the
-                ' makefile and the copy instructions shown by BuildMakeFile.
-                Call BuildMakeFile(aDialogBuildOptions.DebugMode, aDialogBuildOptions.ServerType, aDialogBuildOptions.ServerPath)
+                ' A batch file is written only for ServerType 1, and only once BuildMakeFile has
+                ' written the makefile. Other server types get only the makefile and the copy
+                ' instructions shown by BuildMakeFile.
                 'Write batch file to build user library
-                If aDialogBuildOptions.ServerType = 1 Then
+                If BuildMakeFile(aDialogBuildOptions.DebugMode, aDialogBuildOptions.ServerType, aDialogBuildOptions.ServerPath) AndAlso aDialogBuildOptions.ServerType = 1 Then
 
                     'Create batch file with instructions to build user library
                     If Dir(Path.Combine(WorkingFolder, sBuildBAT)) <> vbNullString Then Call Kill(Path.Combine(WorkingFolder, sBuildBAT))

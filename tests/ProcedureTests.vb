@@ -20,6 +20,17 @@ Public Class ProcedureTests
         Return DirectCast(f, FormProcOrg)
     End Function
 
+    ''' <summary>Runs Action while the installation's file Name is moved away.</summary>
+    Private Shared Sub Without(ByVal Name As String, ByVal Action As Action)
+        Dim Kept As String = Path.Combine(Install, Name)
+        File.Move(Kept, Kept & ".away")
+        Try
+            Action()
+        Finally
+            File.Move(Kept & ".away", Kept)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CheckingCopiesTheTemplatesAndAsksBeforeOverwriting()
         Dim Work As String = Path.Combine(Driver.NewFolder(), "new")
@@ -58,6 +69,24 @@ Public Class ProcedureTests
         End Using
         Assert.Equal({True, False}, Checked)
         Assert.Equal("edited", File.ReadAllText(Path.Combine(Work, "gasheat.f")))
+        Assert.Equal(Template("gasheatI.f"), File.ReadAllText(Path.Combine(Work, "gasheatI.f")))
+    End Sub
+
+    <Fact>
+    Public Sub AfterAFailedLoadCheckingStillCopiesTheTemplates()
+        Dim Work As String = WorkWith("liqiso")
+        File.Delete(Path.Combine(Work, "liqisoI.f"))
+        Without(Path.Combine("ProcDefs", "liqisoI.f"),
+                Sub()
+                    Using d As New Driver
+                        d.On("LoadProcList", Driver.Press("OK"))
+                        d.On("Procedure Organizer", Function(f) Driver.Post(f, Sub() Organizer(f).lstMain.SetItemChecked(0, True)))
+                        d.On("Add Procedure To Build", Driver.Press("OK"))
+                        d.On("Procedure Organizer", Driver.Press("Close"))
+                        Driver.RunHost("Procedures", Driver.Sample, Work)
+                        d.Finish()
+                    End Using
+                End Sub)
         Assert.Equal(Template("gasheatI.f"), File.ReadAllText(Path.Combine(Work, "gasheatI.f")))
     End Sub
 
@@ -113,6 +142,23 @@ Public Class ProcedureTests
         Assert.Contains("ECHO Preparing for gasusersub.dll", Batch)
         Assert.Contains("ECHO Preparing for liqusersub.dll", Batch)
         Assert.Equal(2, Batch.Split({"nmake INTEL_FORTRAN=""1"" -f Makeusercode"}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+    <Fact>
+    Public Sub BuildWithoutAMakefileWritesNoBatchFile()
+        Dim Work As String = WorkWith("gasheat")
+        Without(Path.Combine("Procedures", "makestub.int"),
+                Sub()
+                    Using d As New Driver
+                        d.On("Procedure Organizer", Driver.Press("Build"))
+                        d.On("Library Build Options", Driver.Press("OK"))
+                        d.On("BuildMakeFile", Driver.Press("OK"))
+                        d.On("Procedure Organizer", Driver.Press("Close"))
+                        Driver.RunHost("Procedures", Driver.Sample, Work)
+                        d.Finish()
+                    End Using
+                End Sub)
+        Assert.False(File.Exists(Path.Combine(Work, "BuildDLL.bat")))
     End Sub
 
     <Fact>
