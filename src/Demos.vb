@@ -67,7 +67,7 @@ End Class
 
         Exist = False
         For Each objitem In mCol
-            If objitem.Name Like Name Then
+            If objitem.Name = Name Then
                 Exist = True
                 Exit Function
             End If

@@ -26,6 +26,7 @@ Imports ChromShared.General
 
         Try
             Build = False
+            sLib = String.Empty
             If Count > 0 Then
                 Dim Temp As String
                 Dim Item As Library
@@ -74,9 +75,7 @@ Imports ChromShared.General
         Dim Item As Library
         Exist = False
         For Each Item In mCol
-            ' Name is used as the Like pattern, so any wildcard characters in it match more than
-            ' one library.
-            If Item.Name Like Name Then
+            If Item.Name = Name Then
                 Exist = True
                 Exit For
             End If

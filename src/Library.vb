@@ -92,11 +92,11 @@ Imports VB = Microsoft.VisualBasic
             If Not DebugMode Then
                 ' Resource ID 2 is where the manifest tool embeds a DLL's manifest.
                 sTmp = Name & sDLLSuf & ": $(" & Name & sLibOBJSuf & ") $(USERTARGETS)" & vbNewLine & vbTab & sEcho & " Building Dynamic Link Library " & Name & sDLLSuf & vbNewLine & vbTab & sLinkOpt & " $(" & Name & sLibOBJSuf & ") \" & vbNewLine & vbTab & """$(ATUTCFORPATH)" & sAMSupLib & "$(OLB)"" \" & vbNewLine & vbTab & "$(ALT_EXECUTABLE)""" & Name & sDLLSuf & """ $(USERLIBPATHS) $(USERLIBS) $(SYSLIBS)" & vbNewLine & _
-                    "MT -manifest """ & Name & sManifest & """ -outputresource:""" & Name & sDLLSuf & ";2"" " & vbNewLine & _
+                    vbTab & "MT -manifest """ & Name & sManifest & """ -outputresource:""" & Name & sDLLSuf & ";2"" " & vbNewLine & _
                     "#" & vbNewLine
             Else
                 sTmp = Name & sDLLSuf & ": $(" & Name & sLibOBJSuf & ") $(USERTARGETS)" & vbNewLine & vbTab & sEcho & " Building Dynamic Link Library " & Name & sDLLSuf & vbNewLine & vbTab & sLinkOptD & " $(" & Name & sLibOBJSuf & ") \" & vbNewLine & vbTab & """$(ATUTCFORPATH)" & sAMSupLib & "$(OLB)"" \" & vbNewLine & vbTab & "$(ALT_EXECUTABLE)""" & Name & sDLLSuf & """ $(USERLIBPATHS) $(USERLIBS) $(SYSLIBS)" & vbNewLine & _
-                    "MT -manifest """ & Name & sManifest & """ -outputresource:""" & Name & sDLLSuf & ";2"" " & vbNewLine & _
+                    vbTab & "MT -manifest """ & Name & sManifest & """ -outputresource:""" & Name & sDLLSuf & ";2"" " & vbNewLine & _
                     "#" & vbNewLine
             End If
 

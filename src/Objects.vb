@@ -63,9 +63,7 @@ End Class
         Exist = False
 
         For Each obj As ObjectInfo In mCol
-            ' Like treats SourceName as a pattern, so a name holding *, ?, # or [ matches every
-            ' member it fits, not only an equal name.
-            If obj.SourceName Like SourceName Then
+            If obj.SourceName = SourceName Then
                 Exist = True
                 Exit Function
             End If
@@ -75,8 +73,7 @@ End Class
 
     End Function
     ''' <summary>
-    ''' Returns the new member, or Nothing after a message box when Exist reports the name. A
-    ''' pattern name that matches an existing member is refused the same way.
+    ''' Returns the new member, or Nothing after a message box when Exist reports the name.
     ''' </summary>
     Public Function Add(ByRef SourceName As String, ByRef WrapperName As String) As ObjectInfo
 

@@ -117,8 +117,7 @@ End Class
         Exist = False
 
         For Each objitem In mCol
-            ' Like treats Name as a pattern, so wildcard characters match more than an equal name.
-            If objitem.Name Like Name Then
+            If objitem.Name = Name Then
                 Exist = True
                 Exit Function
             End If

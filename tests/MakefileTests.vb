@@ -26,7 +26,7 @@ Public Class MakefileTests
         vbTab & "$(C_LINK) $(C_OPTL) $(DLLOPT) $(gasusersub_Objects) \",
         vbTab & """$(ATUTCFORPATH)libatdll$(OLB)"" \",
         vbTab & "$(ALT_EXECUTABLE)""gasusersub$(DLL)"" $(USERLIBPATHS) $(USERLIBS) $(SYSLIBS)",
-        "MT -manifest ""gasusersub.dll.manifest"" -outputresource:""gasusersub$(DLL);2"" ",
+        vbTab & "MT -manifest ""gasusersub.dll.manifest"" -outputresource:""gasusersub$(DLL);2"" ",
         "#",
         "liqusersub_Objects = washI$(OBJ) wash$(OBJ)",
         "#",
@@ -37,13 +37,17 @@ Public Class MakefileTests
         vbTab & "$(C_LINK) $(C_OPTL) $(DLLOPT) $(liqusersub_Objects) \",
         vbTab & """$(ATUTCFORPATH)libatdll$(OLB)"" \",
         vbTab & "$(ALT_EXECUTABLE)""liqusersub$(DLL)"" $(USERLIBPATHS) $(USERLIBS) $(SYSLIBS)",
-        "MT -manifest ""liqusersub.dll.manifest"" -outputresource:""liqusersub$(DLL);2"" ",
+        vbTab & "MT -manifest ""liqusersub.dll.manifest"" -outputresource:""liqusersub$(DLL);2"" ",
         "#", ""})
 
     <Fact>
     Public Sub BuildWritesSortedLibrariesWithTheirObjects()
         Dim Text As String = Nothing
-        Assert.True(TwoLibraries().Build(Text, False))
+        Dim Libs As Libraries = TwoLibraries()
+        Assert.True(Libs.Build(Text, False))
+        Assert.Equal(Plain, Text)
+        ' Built again, the same libraries give the same text, not the first text twice.
+        Assert.True(Libs.Build(Text, False))
         Assert.Equal(Plain, Text)
     End Sub
 
@@ -68,12 +72,16 @@ Public Class MakefileTests
     Public Sub DuplicateNamesAreRefusedWithAMessage()
         Dim Libs As New Libraries
         Using d As New Driver
-            d.On("Procedures Class", Driver.Press("OK")).On("Objects Class", Driver.Press("OK"))
-            Libs.Add("gasusersub").Objects.Add("heat", "heatI")
-            Assert.Null(Libs.Add("GASUSERSUB"))
-            Assert.Null(Libs.Item(1).Objects.Add("Heat", "otherI"))
+            d.On("Procedures Class", Driver.Press("OK")).On("Objects Class", Driver.Press("OK")).On("Procedures Class", Driver.Press("OK"))
+            ' Names holding pattern characters are compared as they are.
+            Libs.Add("gas#usersub").Objects.Add("heat[1]", "heatI")
+            Assert.Null(Libs.Add("GAS#USERSUB"))
+            Assert.Null(Libs.Item(1).Objects.Add("Heat[1]", "otherI"))
+            Dim Procs As New Procedures
+            Procs.Add("Heat #1", "heat", "gas_", "")
+            Assert.Null(Procs.Add("heat #1", "other", "gas_", ""))
             d.Finish()
-            Assert.Equal({"Procedures Class: The member GASUSERSUB already exists", "Objects Class: The member Heat already exists"}, d.Seen)
+            Assert.Equal({"Procedures Class: The member GAS#USERSUB already exists", "Objects Class: The member Heat[1] already exists", "Procedures Class: The member heat #1 already exists"}, d.Seen)
         End Using
         Assert.Equal(1, Libs.Count)
         Assert.Equal("heatI", Libs.Item(1).Objects.Item(1).WrapperName)
