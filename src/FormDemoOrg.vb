@@ -77,11 +77,11 @@ Friend Class FormDemoOrg
         End Set
     End Property
     Private Sub LoadDemos()
+        Dim iInput As Integer
         Try
             'This routine interrogates the demo.id files in the
             'subfolders of the sub directory the application is installed into
             Dim sLine, sFName As String
-            Dim iInput As Integer
             AvailableDemos.Clear()
             sFName = Dir(My.Application.Info.DirectoryPath & sDemoDir, FileAttribute.Directory)
             Do Until sFName = ""
@@ -150,6 +150,7 @@ Friend Class FormDemoOrg
             End With
         Catch
             Call ChromShared.General.DisplayError("LoadDemos")
+            FileClose(iInput)
         End Try
     End Sub
 

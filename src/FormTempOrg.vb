@@ -66,6 +66,7 @@ Partial Friend Class FormTempOrg
     End Property
 
     Private Sub LoadTemplates()
+        Dim KeyID As Integer
         Try
 
             Dim Item As Demo
@@ -74,7 +75,6 @@ Partial Friend Class FormTempOrg
 
             AvailableTemplates.Clear()
 
-            Dim KeyID As Integer
             Dim TemplateName As String
             Dim Description As String
 
@@ -130,6 +130,7 @@ Partial Friend Class FormTempOrg
 
         Catch
             DisplayError("LoadTemplates")
+            FileClose(KeyID)
         End Try
     End Sub
 

@@ -42,6 +42,25 @@ Public Class OrganizerTests
     End Sub
 
     <Fact>
+    Public Sub DemosLeavesAnEmptyDemoIdClosed()
+        Dim Broken As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "Examples", "Broken")
+        Directory.CreateDirectory(Broken)
+        Try
+            File.WriteAllText(Path.Combine(Broken, "demo.id"), "")
+            Using d As New Driver
+                d.On("LoadDemos", Driver.Press("OK"))
+                d.On("Demonstration Organizer", Driver.Press("Close"))
+                Driver.RunHost("Demos", Driver.Sample, Driver.NewFolder())
+                d.Finish()
+            End Using
+            ' While the host still runs, the file can be mended.
+            File.WriteAllText(Path.Combine(Broken, "demo.id"), "Broken demo")
+        Finally
+            Directory.Delete(Broken, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TemplatesCopiesTheTemplateUnderANewFolderName()
         Dim Work As String = Driver.NewFolder()
         Directory.CreateDirectory(Path.Combine(Work, "Plant1"))
