@@ -14,7 +14,7 @@ Public Class UtilsTests
     Public Sub RunStartsAProgramAndReturnsItsId()
         Dim Id As Integer = New Shell_Renamed().Run("sleep 5")
         Dim Started As Process = Process.GetProcessById(Id)
-        Assert.Equal("sleep", Started.ProcessName)
+        Assert.Equal("sleep", Path.GetFileName(Started.ProcessName))
         Started.Kill()
     End Sub
 
