@@ -116,9 +116,8 @@ Friend Class FormProcOrg
         '+++
 
         Dim iFileNum As Integer
-        Dim nl, sProcSub As String
         Dim sProcName As String, sProcSubName As String
-        Dim sProcArgs As String
+        Dim sProcPhase As String
         Dim aProcItem As Procedure
         Dim i As Integer
 
@@ -126,7 +125,7 @@ Friend Class FormProcOrg
 
             sProcName = String.Empty
             sProcSubName = String.Empty
-            sProcArgs = String.Empty
+            sProcPhase = String.Empty
 
             iFileNum = FreeFile()
 
@@ -137,17 +136,17 @@ Friend Class FormProcOrg
                      System.IO.Path.DirectorySeparatorChar & sProcDefs &
                      System.IO.Path.DirectorySeparatorChar & sProcDefs & ".dat", OpenMode.Input)
 
-            ' Each record is three comma-separated fields read by Input: sub name, display name,
-            ' arguments. A record short of three fields makes Input read past the end and raise an
+            ' Each record is three comma-separated fields read by Input: display name, sub name,
+            ' phase. A record short of three fields makes Input read past the end and raise an
             ' error.
             Do While Not EOF(iFileNum)
-                Input(iFileNum, sProcSubName)
                 Input(iFileNum, sProcName)
-                Input(iFileNum, sProcArgs)
+                Input(iFileNum, sProcSubName)
+                Input(iFileNum, sProcPhase)
 
-                ' Duplicate sub names are dropped; the first record wins.
-                If Not AvailableProcs.Exist(sProcSubName) Then
-                    Call AvailableProcs.Add(sProcSubName, sProcName, sProcArgs, "")
+                ' Duplicate display names are dropped; the first record wins.
+                If Not AvailableProcs.Exist(sProcName) Then
+                    Call AvailableProcs.Add(sProcName, sProcSubName, sProcPhase, "")
                 End If
             Loop
 
@@ -193,8 +192,7 @@ Friend Class FormProcOrg
             bLoading = False
 
         Catch
-            sProcName = "LoadProcList"
-            Call DisplayError(sProcName)
+            Call DisplayError("LoadProcList")
             Call FileClose(iFileNum)
             lstMain.Visible = True
             bLoading = False
@@ -223,19 +221,15 @@ Friend Class FormProcOrg
         'PARAMETERS:
         '*************************************************************************************
 
-        Dim sNewBase As String, sMSCBase As String, sMSCBase1 As String, sLibStat As String
-        Dim sNewBase1 As String
+        Dim sNewBase As String, sMSCBase As String
         Dim UserObjs As Libraries   'Collection of libraries
         Dim aUserLib As Library     'Library object
         Dim sTotalLib As String
-        Dim sUserSubLib As String
         Dim sProcFolder As String 'Procedures folder of the installation
         Dim sStubSrc As String 'Source MakeStub file to be copied
         Dim sStubDest As String 'Copy target MakeStub file
         Dim iFile As Integer, iStub As Integer
         Dim aFile As ObjectInfo
-        Dim sTempString As String
-        Dim I As Integer
         Dim sTargetPlatform As String
         Dim sInstPath As String
         Dim aProc As Procedure
@@ -444,9 +438,7 @@ ExitDoNothing:
 
         Catch
 
-            sTargetPlatform = "BuildMakeFile"
-
-            Call DisplayError(sTargetPlatform)
+            Call DisplayError("BuildMakeFile")
 
             Exit Function
 
@@ -467,7 +459,6 @@ ExitDoNothing:
         Dim aUserSublib As Procedure
         Dim UserDLL As Integer
         Dim aDialogBuildOptions As DialogBuildOptions
-        Dim FormHelpObject As Object
 
 
         Try
@@ -645,8 +636,7 @@ ExitDoNothing:
 
 
         Catch
-            Dim sProcName As String = "BuildDLL"
-            Call DisplayError(sProcName)
+            Call DisplayError("BuildDLL")
             Me.Enabled = True
             Exit Sub
         End Try
@@ -660,8 +650,7 @@ ExitDoNothing:
             Call Shell(Path.Combine(WorkingFolder, sBuildBAT), AppWinStyle.NormalFocus)
 
         Catch
-            Dim sProcName As String = "RunbuildScript"
-            Call DisplayError(sProcName)
+            Call DisplayError("RunbuildScript")
             Exit Sub
         End Try
     End Sub
@@ -705,9 +694,9 @@ ExitDoNothing:
                                     sProcFileName = WorkingFolder & Path.DirectorySeparatorChar & AvailableProcs.Item(GetItemString(lstMain, i - 1)).SubName
                                     ' Only unchecked items whose source exists are touched, and
                                     ' the wrapper goes with its source.
-                                    If .GetItemChecked(i - 1) = False And (Dir((sProcFileName & sExt), 0) <> vbNullString) Then
+                                    If .GetItemChecked(i - 1) = False And (Dir(sProcFileName & sExt, FileAttribute.Normal) <> vbNullString) Then
                                         Call Kill(sProcFileName & sExt)
-                                        If Dir((sProcFileName & sWrapExt), 0) <> vbNullString Then
+                                        If Dir(sProcFileName & sWrapExt, FileAttribute.Normal) <> vbNullString Then
                                             Call Kill(sProcFileName & sWrapExt)
                                         End If
                                     End If
@@ -721,8 +710,7 @@ ExitDoNothing:
             End Select
 
         Catch
-            Dim sProcName As String = "cmdMain_Click"
-            Call DisplayError(sProcName)
+            Call DisplayError("cmdMain_Click")
             Exit Sub
         End Try
 
@@ -772,13 +760,13 @@ ExitDoNothing:
                 ' means unchecking.
                 If .GetItemChecked(Index) = False Then
                     'check - copy the procedure template and its wrapper to the working folder
-                    If Dir((sProcFileName & sExt), 0) <> vbNullString Then
+                    If Dir(sProcFileName & sExt, FileAttribute.Normal) <> vbNullString Then
                         iRet = MsgBox("A source file for the procedure" & vbCrLf & AvailableProcs.Item(GetItemString(lstMain, Index)).Name & " already exists." & vbCrLf & vbCrLf & "Do you wish to overwrite this" & vbCrLf & "file with a new template?", (MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2), "Include Procedure")
                         ' Answering No keeps the existing source and wrapper untouched. The item
                         ' still becomes checked, because the change is not cancelled.
                         If iRet = MsgBoxResult.No Then Exit Sub
                         Call Kill(sProcFileName & sExt)
-                        If Dir((sProcFileName & sWrapExt), 0) <> vbNullString Then
+                        If Dir(sProcFileName & sWrapExt, FileAttribute.Normal) <> vbNullString Then
                             Call Kill(sProcFileName & sWrapExt)
                         End If
                     End If
@@ -796,7 +784,7 @@ ExitDoNothing:
                     Call MsgBox("The source file " & LCase(AvailableProcs.Item(GetItemString(lstMain, Index)).SubName) & ".f" & vbCrLf & "for procedure " & AvailableProcs.Item(GetItemString(lstMain, Index)).Name & vbCrLf & "along with its respective wrapper has" & vbCrLf & "been copied to " & WorkingFolder, vbInformation, "Add Procedure To Build")
                 Else
                     'uncheck - the source file may be deleted when the form is closed
-                    If Dir((sProcFileName & sExt), 0) <> vbNullString Then
+                    If Dir(sProcFileName & sExt, FileAttribute.Normal) <> vbNullString Then
                         ' Unchecking deletes nothing. It only flags that Close should offer to
                         ' delete the source.
                         UncheckProcs = True
@@ -807,8 +795,7 @@ ExitDoNothing:
             Exit Sub
 
         Catch
-            Dim sProcName As String = "lstMain_ItemCheck"
-            Call DisplayError(sProcName)
+            Call DisplayError("lstMain_ItemCheck")
             Exit Sub
         End Try
 
@@ -824,12 +811,12 @@ ExitDoNothing:
     ''' </summary>
     Private Sub tmrMain_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrMain.Tick
         Dim iline As Integer
-        cmdMain.Item((0)).Enabled = False
-        cmdMain.Item((1)).Enabled = False
+        cmdMain.Item(0).Enabled = False
+        cmdMain.Item(1).Enabled = False
         For iline = 1 To lstMain.Items.Count
             If lstMain.GetItemChecked(iline - 1) = True Then
-                cmdMain.Item((0)).Enabled = True
-                cmdMain.Item((1)).Enabled = True
+                cmdMain.Item(0).Enabled = True
+                cmdMain.Item(1).Enabled = True
                 Exit For
             End If
         Next
