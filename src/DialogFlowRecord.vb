@@ -166,21 +166,21 @@ Friend Class DialogFlowRecord
 	End Sub
 	
 	Private Sub DisableStream()
-        grpOpt.Item(CType(0, Short)).Enabled = False
+        grpOpt.Item(0).Enabled = False
         Dim oRad As System.Windows.Forms.RadioButton
         For Each oRad In optStream
             oRad.Enabled = False
         Next oRad
-        ToggleFrame(grpOpt.Item(CType(2, Short)), False)
+        ToggleFrame(grpOpt.Item(2), False)
 	End Sub
 	
 	Private Sub DisableColumn()
-        grpOpt.Item(CType(1, Short)).Enabled = False
+        grpOpt.Item(1).Enabled = False
         Dim oRad As System.Windows.Forms.RadioButton
         For Each oRad In optColumn
             oRad.Enabled = False
         Next oRad
-        ToggleFrame(grpOpt.Item(CType(3, Short)), False)
+        ToggleFrame(grpOpt.Item(3), False)
 	End Sub
 	
 	Private Sub WriteBackProfiles()
@@ -232,7 +232,7 @@ Friend Class DialogFlowRecord
 			oVars = Flowsheet.FindMatchingVariables("~")
 			Dim oVar As Object
 			Dim nKidIndex As Integer
-			Dim sVarUnits As String
+			Dim sVarName As String
 			Dim bRecord As Boolean
             Dim bRecordTotals As Boolean = CType(Flowsheet.Global.Reporting.Value, Boolean)
             Dim asRepVar As String() 'container for the names of the totals report variables to be separately recorded
@@ -255,7 +255,7 @@ Friend Class DialogFlowRecord
 			' This pass runs only if the stream frame is enabled (some stream phase exists) and
 			' "No Variables" is not chosen. A flowsheet whose only streams are ionx_r_, chrom_r_
 			' or chrom_Solid_ connections has names but no phase, so it is skipped.
-			If sStrmNames <> "" And grpOpt.Item(CType(0, Short)).Enabled And Not optStream.Item(CType(0, Short)).Checked Then
+			If sStrmNames <> "" And grpOpt.Item(0).Enabled And Not optStream.Item(0).Checked Then
                 For nKidIndex = LBound(asKids) To UBound(asKids)
                     oVars = Flowsheet.Streams(asKids(nKidIndex)).FindMatchingVariables("~")
                     For Each oVar In oVars
@@ -265,34 +265,34 @@ Friend Class DialogFlowRecord
                                     ' Strips the "name." prefix and assumes GetPath starts with
                                     ' the stream name. Example: stream "S1" with path "S1.T":
                                     ' Len("S1.") = 3, so Mid from 4 gives "T".
-                                    sVarUnits = Mid(oVar.GetPath, Len(CStr(asKids(nKidIndex)) & ".") + 1)
-                                    If Not IsReversibleVar(sVarUnits) Then
+                                    sVarName = Mid(oVar.GetPath, Len(asKids(nKidIndex) & ".") + 1)
+                                    If Not IsReversibleVar(sVarName) Then
                                         bRecord = False
-                                        Select Case LCase(Microsoft.VisualBasic.Left(sVarUnits, 1))
+                                        Select Case LCase(Microsoft.VisualBasic.Left(sVarName, 1))
                                             Case "f", "v"
                                                 ' The category comes from the first letter, compared
                                                 ' case-insensitively. "All Variables" records every
                                                 ' category. Otherwise the matching chkStream box
                                                 ' must be both checked and enabled, so a checked box
                                                 ' left disabled for an absent phase records nothing.
-                                                bRecord = optStream.Item(CType(1, Short)).Checked Or (chkStream.Item(CType(0, Short)).CheckState = CheckState.Checked And chkStream.Item(CType(0, Short)).Enabled)
+                                                bRecord = optStream.Item(1).Checked Or (chkStream.Item(0).CheckState = CheckState.Checked And chkStream.Item(0).Enabled)
                                             Case "y", "c", "r", "x", "w"
                                                 ' Names starting "cycle" share the letter c but are
                                                 ' not composition.
-                                                If Not (sVarUnits Like "cycle*") Then
-                                                    bRecord = optStream.Item(CType(1, Short)).Checked Or (chkStream.Item(CType(1, Short)).CheckState = CheckState.Checked And chkStream.Item(CType(1, Short)).Enabled)
+                                                If Not (sVarName Like "cycle*") Then
+                                                    bRecord = optStream.Item(1).Checked Or (chkStream.Item(1).CheckState = CheckState.Checked And chkStream.Item(1).Enabled)
                                                 End If
                                             Case "t"
-                                                If Not (sVarUnits Like "total*") Then
-                                                    bRecord = optStream.Item(CType(1, Short)).Checked Or (chkStream.Item(CType(2, Short)).CheckState = CheckState.Checked And chkStream.Item(CType(2, Short)).Enabled)
+                                                If Not (sVarName Like "total*") Then
+                                                    bRecord = optStream.Item(1).Checked Or (chkStream.Item(2).CheckState = CheckState.Checked And chkStream.Item(2).Enabled)
                                                 End If
                                             Case "p"
                                                 ' Only the single-letter name counts as pressure.
-                                                If Len(sVarUnits) = 1 Then
-                                                    bRecord = optStream.Item(CType(1, Short)).Checked Or (chkStream.Item(CType(3, Short)).CheckState = CheckState.Checked And chkStream.Item(CType(3, Short)).Enabled)
+                                                If Len(sVarName) = 1 Then
+                                                    bRecord = optStream.Item(1).Checked Or (chkStream.Item(3).CheckState = CheckState.Checked And chkStream.Item(3).Enabled)
                                                 End If
                                             Case "h"
-                                                bRecord = optStream.Item(CType(1, Short)).Checked Or (chkStream.Item(CType(4, Short)).CheckState = CheckState.Checked And chkStream.Item(CType(4, Short)).Enabled)
+                                                bRecord = optStream.Item(1).Checked Or (chkStream.Item(4).CheckState = CheckState.Checked And chkStream.Item(4).Enabled)
                                             Case Else
                                                 bRecord = False
                                         End Select
@@ -308,7 +308,7 @@ Friend Class DialogFlowRecord
 			Application.DoEvents()
 			
 			asKids = Split(sColNames, sDelim)
-			If sColNames <> "" And grpOpt.Item(CType(1, Short)).Enabled And Not optColumn.Item(CType(0, Short)).Checked Then
+			If sColNames <> "" And grpOpt.Item(1).Enabled And Not optColumn.Item(0).Checked Then
                 For nKidIndex = LBound(asKids) To UBound(asKids)
                     ' The variable set depends on block type: beds search under layer(*),
                     ' separators under column_(*), and columns at the block's top level.
@@ -330,33 +330,33 @@ Friend Class DialogFlowRecord
                                 If CBool(.IsAlgebraicVariable) And (((Flowsheet.Blocks(asKids(nKidIndex)).TypeName Like "*_bed" Or Flowsheet.Blocks(asKids(nKidIndex)).TypeName Like "*_ccc_separator") And WithinLevels(.Name, 2)) Or (Flowsheet.Blocks(asKids(nKidIndex)).TypeName Like "*_column" And WithinLevels(.Name, 1))) Then
                                     ' Keeps the text after the last dot. Example: "layer(1).tg(3)"
                                     ' gives "tg(3)".
-                                    sVarUnits = Mid(CStr(oVar.Name), InStrRev(CStr(oVar.Name), ".") + 1)
-                                    Select Case LCase(Microsoft.VisualBasic.Left(sVarUnits, 1))
+                                    sVarName = Mid(CStr(oVar.Name), InStrRev(CStr(oVar.Name), ".") + 1)
+                                    Select Case LCase(Microsoft.VisualBasic.Left(sVarName, 1))
                                         Case "y", "x"
                                             ' Any name starting with y or x counts as material
                                             ' fraction; the other letters also need one of the
                                             ' listed prefixes.
-                                            bRecord = optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(0, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(0, Short)).Enabled)
+                                            bRecord = optColumn.Item(1).Checked Or (chkProfile.Item(0).CheckState = CheckState.Checked And chkProfile.Item(0).Enabled)
                                         Case "r"
-                                            bRecord = (sVarUnits Like "rhol(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(1, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(1, Short)).Enabled))
+                                            bRecord = (sVarName Like "rhol(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(1).CheckState = CheckState.Checked And chkProfile.Item(1).Enabled))
                                         Case "c"
-                                            bRecord = (sVarUnits Like "c(*" Or sVarUnits Like "c2(*" Or sVarUnits Like "cms(*" Or sVarUnits Like "cms2(*" Or sVarUnits Like "cs(*" Or sVarUnits Like "cs2(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(1, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(1, Short)).Enabled))
+                                            bRecord = (sVarName Like "c(*" Or sVarName Like "c2(*" Or sVarName Like "cms(*" Or sVarName Like "cms2(*" Or sVarName Like "cs(*" Or sVarName Like "cs2(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(1).CheckState = CheckState.Checked And chkProfile.Item(1).Enabled))
                                         Case "w"
-                                            bRecord = (sVarUnits Like "w(*" Or sVarUnits Like "w_pmb(*" Or sVarUnits Like "w2(*" Or sVarUnits Like "w2_pmb(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(2, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(2, Short)).Enabled))
+                                            bRecord = (sVarName Like "w(*" Or sVarName Like "w_pmb(*" Or sVarName Like "w2(*" Or sVarName Like "w2_pmb(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(2).CheckState = CheckState.Checked And chkProfile.Item(2).Enabled))
                                         Case "j"
-                                            bRecord = (sVarUnits Like "j(*" Or sVarUnits Like "j2(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(2, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(2, Short)).Enabled))
+                                            bRecord = (sVarName Like "j(*" Or sVarName Like "j2(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(2).CheckState = CheckState.Checked And chkProfile.Item(2).Enabled))
                                         Case "p"
-                                            bRecord = (sVarUnits Like "p(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(3, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(3, Short)).Enabled))
+                                            bRecord = (sVarName Like "p(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(3).CheckState = CheckState.Checked And chkProfile.Item(3).Enabled))
                                         Case "v"
-                                            bRecord = (sVarUnits Like "vg(*" Or sVarUnits Like "vl_out(*" Or sVarUnits Like "vgf_min" Or sVarUnits Like "vg_max") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(4, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(4, Short)).Enabled))
+                                            bRecord = (sVarName Like "vg(*" Or sVarName Like "vl_out(*" Or sVarName Like "vgf_min" Or sVarName Like "vg_max") And (optColumn.Item(1).Checked Or (chkProfile.Item(4).CheckState = CheckState.Checked And chkProfile.Item(4).Enabled))
                                         Case "t"
-                                            bRecord = ((sVarUnits Like "tg(*" Or sVarUnits Like "tg2(*" Or sVarUnits Like "tl(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(5, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(5, Short)).Enabled))) Or _
-                                              ((sVarUnits Like "ts(*" Or sVarUnits Like "ts2(*") And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(6, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(6, Short)).Enabled))) Or _
-                                              (sVarUnits Like "tw(*" And (optColumn.Item(CType(1, Short)).Checked Or (chkProfile.Item(CType(7, Short)).CheckState = CheckState.Checked And chkProfile.Item(CType(7, Short)).Enabled)))
+                                            bRecord = ((sVarName Like "tg(*" Or sVarName Like "tg2(*" Or sVarName Like "tl(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(5).CheckState = CheckState.Checked And chkProfile.Item(5).Enabled))) Or _
+                                              ((sVarName Like "ts(*" Or sVarName Like "ts2(*") And (optColumn.Item(1).Checked Or (chkProfile.Item(6).CheckState = CheckState.Checked And chkProfile.Item(6).Enabled))) Or _
+                                              (sVarName Like "tw(*" And (optColumn.Item(1).Checked Or (chkProfile.Item(7).CheckState = CheckState.Checked And chkProfile.Item(7).Enabled)))
                                         Case "a"
                                             ' axial_distance is recorded whenever the column pass
                                             ' runs, whatever the checkboxes say.
-                                            bRecord = sVarUnits Like "axial_distance*"
+                                            bRecord = sVarName Like "axial_distance*"
                                         Case Else
                                             bRecord = False
                                     End Select
@@ -540,18 +540,18 @@ Friend Class DialogFlowRecord
 			' The frames are toggled again here because the CheckedChanged handlers fired above
 			' ran before the phase lists were rebuilt.
 			If sStrmPhases <> "" Then
-				ToggleFrame(grpOpt.Item(CType(2, Short)), optStream.Item(CType(2, Short)).Checked)
+				ToggleFrame(grpOpt.Item(2), optStream.Item(2).Checked)
 			Else
 				DisableStream()
 			End If
 			If sColPhases <> "" Then 
-				ToggleFrame(grpOpt.Item(CType(3, Short)), optColumn.Item(CType(2, Short)).Checked)
+				ToggleFrame(grpOpt.Item(3), optColumn.Item(2).Checked)
 			Else
 				DisableColumn()
 			End If
 			' With no stream or column of a known phase there is nothing to record, so OK is
 			' disabled.
-			If sStrmPhases = "" And sColPhases = "" Then cmdMain.Item(CType(0, Short)).Enabled = False
+			If sStrmPhases = "" And sColPhases = "" Then cmdMain.Item(0).Enabled = False
             ' This must stay last, because loading the stored values above fires the change
             ' handlers, which set bDirty.
             bDirty = False
@@ -574,7 +574,7 @@ Friend Class DialogFlowRecord
 		' acts.
 		If eventSender.Checked Then
 			Dim Index As Short = optColumn.GetIndex(eventSender)
-			ToggleFrame(grpOpt.Item(CType(3, Short)), optColumn.Item(CType(2, Short)).Checked)
+			ToggleFrame(grpOpt.Item(3), optColumn.Item(2).Checked)
             'Changes in record profile options result in changes in the flowsheet record attributes.  However, to maintain modularity,
             'don't change the flowsheet record attributes here.  Just record the new value of the checkstate.  The new values are written
             'back to the re-record variables at the user's request via the OK button click.
@@ -586,7 +586,7 @@ Friend Class DialogFlowRecord
         If IsInitializing Then Exit Sub
 		If eventSender.Checked Then
 			Dim Index As Short = optStream.GetIndex(eventSender)
-			ToggleFrame(grpOpt.Item(CType(2, Short)), optStream.Item(CType(2, Short)).Checked)
+			ToggleFrame(grpOpt.Item(2), optStream.Item(2).Checked)
             'Changes in record profile options result in changes in the flowsheet record attributes.  However, to maintain modularity,
             'don't change the flowsheet record attributes here.  Just record the new value of the checkstate.  The new values are written
             'back to the re-record variables at the user's request via the OK button click.
@@ -596,7 +596,7 @@ Friend Class DialogFlowRecord
 	End Sub
 	
     Private Sub F1_overall(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        Flowsheet.Application.Simulation.ShowContextHelp("acm", CType(672008, Integer))
+        Flowsheet.Application.Simulation.ShowContextHelp("acm", 672008)
     End Sub
 
     ''' <summary>
