@@ -102,7 +102,7 @@ Friend Class FormDemoOrg
                             If sDescription = String.Empty Then
                                 sDescription = Trim(sLine)
                             Else
-                                sDescription = sDescription & VB.Chr(13) & VB.Chr(10) & Trim(sLine)
+                                sDescription = sDescription & vbCrLf & Trim(sLine)
                             End If
                         Loop
                         ' The list shows names and lookups use the name, so a later folder with
@@ -246,7 +246,7 @@ Friend Class FormDemoOrg
 			Call cmdMain_Click(cmdMain(0), New System.EventArgs())
 		Else
             ' Shown whenever the list is empty or Open is disabled.
-            MsgBox("Folder of the same name as" & VB.Chr(13) & VB.Chr(10) & "the demonstration file already" & VB.Chr(13) & VB.Chr(10) & "exists in current working" & VB.Chr(13) & VB.Chr(10) & "folder." & VB.Chr(13) & VB.Chr(10) & VB.Chr(13) & VB.Chr(10) & "Please delete and try again", MsgBoxStyle.Information, "Demonstration Organizer")
+            MsgBox("Folder of the same name as" & vbCrLf & "the demonstration file already" & vbCrLf & "exists in current working" & vbCrLf & "folder." & vbCrLf & vbCrLf & "Please delete and try again", MsgBoxStyle.Information, "Demonstration Organizer")
 		End If
 	End Sub
 

@@ -109,7 +109,7 @@ Friend Class FormPropOrg
         Try
             ' A missing list (Nothing) and a COM failure both count as not modifiable.
             lst = Properties.ComponentList(compLst)
-            Return CBool(lst IsNot Nothing)
+            Return lst IsNot Nothing
         Catch e As COMException
             'Can't access the list presumably so return flase
             Return False

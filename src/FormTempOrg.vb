@@ -226,8 +226,7 @@ directorycopy:
                     Me.Hide()
             End Select
         Catch
-            Selection = "cmdMain_Click"
-            DisplayError(Selection)
+            DisplayError("cmdMain_Click")
         End Try
     End Sub
 

@@ -36,7 +36,6 @@ Imports VB = Microsoft.VisualBasic
 	Public Function Build(ByRef OutString As String, ByVal DebugMode As Boolean) As Boolean
         Try
             Dim sTmp As String
-            Dim sObjs() As String
             Dim objInfo As ObjectInfo
             Dim iStartLen As Integer
 

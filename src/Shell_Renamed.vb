@@ -13,8 +13,7 @@ Imports ChromShared
         Try
 
             If IsNothing(WindowStyle) Then
-                ' Style 1 opens the window normally with focus.
-                Run = Shell(PathName, 1)
+                Run = Shell(PathName, AppWinStyle.NormalFocus)
             Else
                 ' A WindowStyle that cannot convert to Short also ends in the handler.
                 Run = Shell(PathName, CShort(WindowStyle))
